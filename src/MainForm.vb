@@ -239,7 +239,7 @@ Public Class MainForm
         End Try
     End Sub
 
-    Private Sub MainForm_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub MainForm_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         If MsgBox("Would you like to save your current settings?", MsgBoxStyle.YesNo, "Save Settings?") = MsgBoxResult.Yes Then
             SaveSettings()
         End If
