@@ -118,8 +118,8 @@ Public Class MainForm
         logFileName = appDataPath & "\Ping Log (" & Now.ToString.Replace("/", "-").Replace(":", "-") & ").txt"
         LogFileUpdate("Beginning of logfile")
 
-        ' This only checks that a run of digits appears somewhere in the text.
-        If Regex.IsMatch(threshholdTextBox.Text, "\d+") = False Then
+        ' Anything but a whole number resets the threshold to 500.
+        If Regex.IsMatch(threshholdTextBox.Text, "^\d+$") = False Then
             threshholdTextBox.Text = 500
         End If
 
