@@ -43,9 +43,9 @@ Public Class MainForm
         numDataPoints = 2000
         Try
             Dim tempRetVal As Integer = NumDataPointsTextBox.Text.Trim
-            ' The box value is used only if it lies strictly between 10 and 2000. Otherwise, or if
-            ' the text is not a number, the limit stays 2000.
-            If tempRetVal < numDataPoints And tempRetVal > 10 Then
+            ' The box value is used if it lies from 10 up to 2000. Otherwise, or if the text is not
+            ' a number, the limit stays 2000.
+            If tempRetVal < numDataPoints And tempRetVal >= 10 Then
                 numDataPoints = tempRetVal
             End If
         Catch ex As Exception

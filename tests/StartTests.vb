@@ -26,4 +26,18 @@ Public Class StartTests
         Assert.Equal("", Form.pingResultsTextBox.Text)
         Assert.Equal("Beginning of logfile", LogText().Trim())
     End Sub
+
+    <Theory>
+    <InlineData("10", 10)>
+    <InlineData("500", 500)>
+    <InlineData("many", 2000)>
+    Public Sub Start_fills_each_series_with_the_chosen_number_of_points(typed As String, points As Integer)
+        OpenForm()
+        SetHosts()
+        Form.NumDataPointsTextBox.Text = typed
+        Form.startButton.PerformClick()
+        For seriesIndex As Integer = 0 To 3
+            Assert.Equal(points, Series(seriesIndex).Points.Count)
+        Next
+    End Sub
 End Class
