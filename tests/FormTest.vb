@@ -29,9 +29,10 @@ Public MustInherit Class FormTest
         filesBefore = Directory.GetFiles(LogFolder)
     End Sub
 
-    ''' <summary>Opens the main window as My.Application creates it.</summary>
-    Protected Sub OpenForm()
+    ''' <summary>Creates the main window as My.Application does, and shows it unless told not to.</summary>
+    Protected Sub OpenForm(Optional show As Boolean = True)
         Form = New Launcher().CreateMainForm()
+        If Not show Then Return
         Form.Show()
         Application.DoEvents()
     End Sub
@@ -53,12 +54,21 @@ Public MustInherit Class FormTest
         poll = New Timer With {.Interval = 100}
         AddHandler poll.Tick,
             Sub()
-                Dim dialog As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) Not TypeOf f Is MainForm)
-                If dialog Is Nothing OrElse replies.Count = 0 Then Return
-                Captions.Add(dialog.Text)
-                If FileToType IsNot Nothing Then dialog.Controls.OfType(Of ComboBox).First().Text = FileToType
-                Dim reply As String = replies.Dequeue()
-                dialog.Controls.OfType(Of Button).First(Function(b) b.Text = reply).PerformClick()
+                If replies.Count = 0 Then Return
+                Dim dialogs = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso Not TypeOf f Is MainForm)
+                Dim button As Button = dialogs.SelectMany(Function(f) f.Controls.OfType(Of Button)).LastOrDefault(Function(b) b.Text = replies.Peek())
+                If button Is Nothing Then
+                    ' A dialog that was not expected is noted and closed, so that the test fails instead of waiting.
+                    For Each unexpected As Form In dialogs.ToList()
+                        Captions.Add("Unexpected: " & unexpected.Text)
+                        unexpected.Close()
+                    Next
+                    Return
+                End If
+                Captions.Add(button.FindForm().Text)
+                If FileToType IsNot Nothing Then button.FindForm().Controls.OfType(Of ComboBox).ToList().ForEach(Sub(box) box.Text = FileToType)
+                replies.Dequeue()
+                button.PerformClick()
             End Sub
         poll.Start()
     End Sub
@@ -86,6 +96,7 @@ Public MustInherit Class FormTest
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Form IsNot Nothing AndAlso Not Form.IsDisposed Then
+            replies.Clear()
             Answer("No")
             Form.Close()
             Pump(300)
