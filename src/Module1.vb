@@ -186,6 +186,8 @@ Module Module1
     Sub DeserializeHashTable(ByVal filename As String, ByRef theHashTable As Hashtable)
         Try
             Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+            ' Only the types that a settings file holds are read.
+            formatter.Binder = New SettingsBinder
             Dim fs As New System.IO.FileStream(filename, IO.FileMode.Open)
             theHashTable = formatter.Deserialize(fs)
             fs.Close()
@@ -194,4 +196,17 @@ Module Module1
         End Try
 
     End Sub
+
+    ' Builds the hashtable and the comparer types that it names, and refuses any other type.
+    ' The keys and values (strings and booleans) are read without a binder.
+    Class SettingsBinder
+        Inherits System.Runtime.Serialization.SerializationBinder
+
+        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+            For Each allowedType As Type In {GetType(Hashtable), GetType(IComparer), GetType(IHashCodeProvider)}
+                If typeName = allowedType.FullName Then Return allowedType
+            Next
+            Throw New System.Runtime.Serialization.SerializationException("Type not allowed in a settings file: " & typeName)
+        End Function
+    End Class
 End Module

@@ -20,6 +20,17 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub A_settings_file_holding_other_types_is_not_loaded()
+        Dim other As New Hashtable From {{"ipAddrTextBox", "127.0.0.6"}, {"intervalTextBox", New ArrayList}}
+        Using fs As New FileStream(SettingsFile, FileMode.Create)
+            Call New Runtime.Serialization.Formatters.Binary.BinaryFormatter().Serialize(fs, other)
+        End Using
+        OpenForm()
+        Assert.Contains("Unable to load preferences from preference file! Failed to deserialize hashtable: ", Form.pingResultsTextBox.Text)
+        Assert.NotEqual("127.0.0.6", Form.ipAddrTextBox.Text)
+    End Sub
+
+    <Fact>
     Public Sub Save_Settings_writes_every_settings_value_and_the_next_start_reads_them_back()
         OpenForm()
         SetHosts("127.0.0.4", "", "127.0.0.5", "localhost")
