@@ -208,10 +208,10 @@ Public Class MainForm
         Try
             ' Opens, appends and closes for every line so the file on disk is complete after each
             ' write. A failure is shown on screen instead, and pinging continues.
-            Dim sw As New StreamWriter(logFileName, True)
-            sw.WriteLine(textToAppend)
-            sw.Flush()
-            sw.Close()
+            Using sw As New StreamWriter(logFileName, True)
+                sw.WriteLine(textToAppend)
+                sw.Flush()
+            End Using
         Catch ex As Exception
             PingUpdate("Error trying to write to log file! " & ex.Message & "; " & If(ex.InnerException Is Nothing, "", ex.InnerException.ToString))
         End Try

@@ -18,15 +18,15 @@ Module Module1
         Return filterMatchCollection
     End Function
 
-    Function SaveTextToFile(ByVal outputText As String, ByVal fullPath As String, Optional ByVal errInfo As String = "") As Boolean
+    Function SaveTextToFile(ByVal outputText As String, ByVal fullPath As String, Optional ByRef errInfo As String = "") As Boolean
 
         Dim result As Boolean = False
 
         Try
             ' if the file currently exists, then overwrite it
-            Dim outputFileWriter As New System.IO.StreamWriter(fullPath)
-            outputFileWriter.Write(outputText)
-            outputFileWriter.Close()
+            Using outputFileWriter As New System.IO.StreamWriter(fullPath)
+                outputFileWriter.Write(outputText)
+            End Using
 
             result = True
         Catch ex As Exception
@@ -175,9 +175,9 @@ Module Module1
     Sub SerializeHashTable(ByVal fileName As String, ByVal theHashTable As Hashtable)
         Try
             Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-            Dim fs As New System.IO.FileStream(fileName, IO.FileMode.Create)
-            formatter.Serialize(fs, theHashTable)
-            fs.Close()
+            Using fs As New System.IO.FileStream(fileName, IO.FileMode.Create)
+                formatter.Serialize(fs, theHashTable)
+            End Using
         Catch ex As Exception
             Throw New Exception("Failed to serialize hashtable: " & ex.Message)
         End Try
@@ -188,9 +188,9 @@ Module Module1
             Dim formatter As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
             ' Only the types that a settings file holds are read.
             formatter.Binder = New SettingsBinder
-            Dim fs As New System.IO.FileStream(filename, IO.FileMode.Open)
-            theHashTable = formatter.Deserialize(fs)
-            fs.Close()
+            Using fs As New System.IO.FileStream(filename, IO.FileMode.Open)
+                theHashTable = formatter.Deserialize(fs)
+            End Using
         Catch ex As Exception
             Throw New Exception("Failed to deserialize hashtable: " & ex.Message)
         End Try
