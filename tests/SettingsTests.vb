@@ -22,9 +22,7 @@ Public Class SettingsTests
     <Fact>
     Public Sub A_settings_file_holding_other_types_is_not_loaded()
         Dim other As New Hashtable From {{"ipAddrTextBox", "127.0.0.6"}, {"intervalTextBox", New ArrayList}}
-        Using fs As New FileStream(SettingsFile, FileMode.Create)
-            Call New Runtime.Serialization.Formatters.Binary.BinaryFormatter().Serialize(fs, other)
-        End Using
+        Module1.SerializeHashTable(SettingsFile, other)
         OpenForm()
         Assert.Contains("Unable to load preferences from preference file! Failed to deserialize hashtable: ", Form.pingResultsTextBox.Text)
         Assert.NotEqual("127.0.0.6", Form.ipAddrTextBox.Text)
