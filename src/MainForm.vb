@@ -33,9 +33,7 @@ Public Class MainForm
         ' Check boxes and buttons stay enabled.
         For Each control In SettingsTabPage.Controls
             If TypeOf control Is TextBox Then
-                Dim btn As New TextBox
-                btn = control
-                btn.Enabled = False
+                CType(control, TextBox).Enabled = False
             End If
         Next
 
@@ -134,9 +132,7 @@ Public Class MainForm
 
         For Each control In SettingsTabPage.Controls
             If TypeOf control Is TextBox Then
-                Dim btn As New TextBox
-                btn = control
-                btn.Enabled = True
+                CType(control, TextBox).Enabled = True
             End If
         Next
     End Sub
