@@ -65,22 +65,22 @@ Public Class MainForm
             Next
 
             'First, snag the textboxes
-            Dim textbox As String = ""
+            Dim host As String = ""
             Select Case seriesIndex
                 Case 0
-                    textbox = ipAddrTextBox.Text.Trim
+                    host = ipAddrTextBox.Text.Trim
                 Case 1
-                    textbox = ipAddrTextBox2.Text.Trim
+                    host = ipAddrTextBox2.Text.Trim
                 Case 2
-                    textbox = ipAddrTextBox3.Text.Trim
+                    host = ipAddrTextBox3.Text.Trim
                 Case 3
-                    textbox = ipAddrTextBox4.Text.Trim
+                    host = ipAddrTextBox4.Text.Trim
             End Select
 
             'And now show those in the legend for the chart (or not!)
-            If textbox.Length > 0 Then
+            If host.Length > 0 Then
                 Chart1.Series(seriesIndex).IsVisibleInLegend = True
-                Chart1.Series(seriesIndex).LegendText = textbox
+                Chart1.Series(seriesIndex).LegendText = host
             Else
                 Chart1.Series(seriesIndex).IsVisibleInLegend = False
             End If
@@ -331,23 +331,23 @@ Public Class MainForm
             pingValues(seriesIndex) = -1 'Indicates "yet to respond" (prevents us from duplicately showing the same data point over and over until a new ping comes in, then we adjust the data point accordingly; otherwise, we may prematurely show an error that's not therE!
 
             'Now, update the legend text appropriately
-            Dim textbox As String = ""
+            Dim host As String = ""
             Select Case seriesIndex
                 Case 0
-                    textbox = ipAddrTextBox.Text.Trim
+                    host = ipAddrTextBox.Text.Trim
                 Case 1
-                    textbox = ipAddrTextBox2.Text.Trim
+                    host = ipAddrTextBox2.Text.Trim
                 Case 2
-                    textbox = ipAddrTextBox3.Text.Trim
+                    host = ipAddrTextBox3.Text.Trim
                 Case 3
-                    textbox = ipAddrTextBox4.Text.Trim
+                    host = ipAddrTextBox4.Text.Trim
             End Select
 
             'And now show those in the legend for the chart (or not!)
-            If textbox.Length > 0 Then
-                textbox = textbox & " (" & newPointText & ")"
+            If host.Length > 0 Then
+                host = host & " (" & newPointText & ")"
                 Chart1.Series(seriesIndex).IsVisibleInLegend = True
-                Chart1.Series(seriesIndex).LegendText = textbox
+                Chart1.Series(seriesIndex).LegendText = host
             Else
                 Chart1.Series(seriesIndex).IsVisibleInLegend = False
             End If
