@@ -176,11 +176,11 @@ Public Class MainForm
                 PingUpdate("(" & Now.ToString & ") An error occurred trying to ping host " & host & ": " & reply.Status.ToString)
                 LogFileUpdate("(" & Now.ToString & ") An error occurred trying to ping host " & host & ": " & reply.Status.ToString)
             Else
-                pingValues(index) = reply.RoundtripTime.ToString
+                pingValues(index) = reply.RoundtripTime
 
                 ' maxpingvalue only rises during a run. It scales the Y axis.
-                If maxpingvalue < reply.RoundtripTime.ToString Then
-                    maxpingvalue = reply.RoundtripTime.ToString
+                If maxpingvalue < reply.RoundtripTime Then
+                    maxpingvalue = reply.RoundtripTime
                 End If
             End If
 
@@ -354,7 +354,7 @@ Public Class MainForm
         Next
 
         'Reset the top-of-the-graph point for Y axis
-        Chart1.ChartAreas(0).AxisY.Maximum = CInt(CInt(maxpingvalue) + CInt(maxpingvalue) * 0.1)
+        Chart1.ChartAreas(0).AxisY.Maximum = CInt(maxpingvalue + maxpingvalue * 0.1)
 
         Chart1.Series.ResumeUpdates()
         Chart1.Series.Invalidate()
