@@ -218,7 +218,7 @@ Public Class MainForm
         ' logFileName stays empty until pinging is first started.
         If logFileName <> "" Then
             Try
-                Dim LogProcess As Process = Process.Start(logFileName)
+                Process.Start(logFileName)
             Catch ex As Exception
                 MessageBox.Show("Error: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Try
@@ -429,7 +429,7 @@ Public Class MainForm
     Private Sub NumDataPointsTextBox_LostFocus(sender As Object, e As EventArgs) Handles NumDataPointsTextBox.LostFocus
         Dim retVal As Integer = -1
         Try
-            retVal = (NumDataPointsTextBox.Text)
+            retVal = NumDataPointsTextBox.Text
             ' Clamps to 10 through 2000. Non-numeric text resets to the default of 180.
             If retVal > 2000 Then
                 NumDataPointsTextBox.Text = 2000
